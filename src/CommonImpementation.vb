@@ -1109,6 +1109,8 @@ Private Sub CommonLoad(Optional ByRef SuppressChange As Boolean = True)
             MsgBox(s2.Message)
         End Try
         Application.Exit()
+        ' Ends here: the rest of the load, and Application.Run, would touch the disposed form.
+        Environment.Exit(0)
     End If
 
     ToolTip1.AutomaticDelay = 1500

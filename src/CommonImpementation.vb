@@ -842,7 +842,7 @@ Private Sub LoadExecuteDataToEncode(ByRef NameFile As String)
                     ' A fresh SaveFileDialog has its default FilterIndex, so every data line
                     ' resets LastSaveExtension to that default.
                     LastSaveExtension = saveFileDialog1.FilterIndex
-                    sDirectoryName = IO.Path.GetDirectoryName(Filename)
+                    sDirectoryName = IO.Path.GetDirectoryName(IO.Path.GetFullPath(Filename))
 
                     saveFileDialog1.InitialDirectory = sDirectoryName
                     ' FileCounter counts only data lines, so IMAGE: lines do not leave gaps in the

@@ -195,11 +195,21 @@ Namespace IDAutomation.Windows.Forms.LinearBarCode
 
         ''' <summary>
         ''' Draws the image with its top left corner at (x, y) in the page units of g, at its
-        ''' physical size.
+        ''' physical size, rendered at the resolution of g.
         ''' </summary>
         Public Sub PaintOnGraphics(ByVal g As Graphics, ByVal x As Single, ByVal y As Single)
-            Using image As Bitmap = BMPPicture
-                g.DrawImage(image, x, y)
+            Dim perInch As Single
+            Select Case g.PageUnit
+                Case GraphicsUnit.Millimeter : perInch = 25.4F
+                Case GraphicsUnit.Inch : perInch = 1
+                Case GraphicsUnit.Point : perInch = 72
+                Case GraphicsUnit.Document : perInch = 300
+                Case GraphicsUnit.Display : perInch = 100
+                Case Else : perInch = g.DpiX
+            End Select
+            Dim scale As Single = perInch / g.DpiX / g.PageScale
+            Using image As Bitmap = Render(g.DpiX)
+                g.DrawImage(image, x, y, image.Width * scale, image.Height * scale)
             End Using
         End Sub
 

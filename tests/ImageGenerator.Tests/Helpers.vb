@@ -109,7 +109,8 @@ Friend Module Helpers
             .UseShellExecute = False, .WorkingDirectory = folder, .RedirectStandardError = True}
         info.EnvironmentVariables("MONO_IOMAP") = "all"
         Using program As Process = Process.Start(info)
-            Dim errors As String = program.StandardError.ReadToEnd()
+            ' Mono's X11 driver at times prints this line of its own while it starts.
+            Dim errors As String = program.StandardError.ReadToEnd().Replace("Could not set X locale modifiers" & vbLf, "")
             program.WaitForExit()
             Assert.Equal("", errors)
             Return program.ExitCode

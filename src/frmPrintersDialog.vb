@@ -17,10 +17,10 @@ Public Class frmPrintersDialog
         For Each printer As String In Printing.PrinterSettings.InstalledPrinters
             cboPrinter.Items.Add(printer)
         Next
-        If Not cboPrinter.Items.Contains(printerToUse) Then
+        If printerToUse = "" OrElse Not cboPrinter.Items.Contains(printerToUse) Then
             printerToUse = New Printing.PrinterSettings().PrinterName
         End If
-        cboPrinter.SelectedIndex = cboPrinter.Items.IndexOf(printerToUse)
+        cboPrinter.SelectedItem = printerToUse
     End Sub
 
 End Class

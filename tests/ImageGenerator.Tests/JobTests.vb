@@ -120,10 +120,16 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub PrintPageHoldsTheTitleAndTheBarcode()
+    Public Sub PrintOffersThePrintersAndThePageHoldsTheTitleAndTheBarcode()
         Dim page As New Bitmap(850, 1100)
         page.SetResolution(100, 100)
         Using form As TestForm = Start(), g As Graphics = Graphics.FromImage(page)
+            Dim shown As Form = Nothing
+            WithDialog(AddressOf form.btnPrintImage.PerformClick, Sub(dialog)
+                                                                      shown = dialog
+                                                                      dialog.Close()
+                                                                  End Sub)
+            Assert.Equal(PrinterSettings.InstalledPrinters.Count, CType(shown, frmPrintersDialog).cboPrinter.Items.Count)
             g.Clear(Color.White)
             Dim bounds As New Rectangle(0, 0, 850, 1100)
             GetType(CommonImpementation).GetMethod("PrintDocumentOnPrintPage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {form, New PrintPageEventArgs(g, bounds, bounds, New PageSettings())})

@@ -247,10 +247,11 @@ Namespace IDAutomation.Windows.Forms.LinearBarCode
                         pattern &= PostnetDigits(AscW(c) - 48)
                     Next
                     pattern &= "1"
-                    If SymbologyID = Symbologies.Planet Then pattern = "1" & pattern.Substring(1, pattern.Length - 2).Replace("0", "s").Replace("1", "0").Replace("s", "1") & "1"
                     height = PostnetHeightTall
                     For i As Integer = 0 To pattern.Length - 1
-                        Dim h As Single = If(pattern(i) = "1"c, PostnetHeightTall, PostnetHeightShort)
+                        ' Planet swaps the tall and short bars of the digits, not of the frame.
+                        Dim tall As Boolean = (pattern(i) = "1"c) Xor (SymbologyID = Symbologies.Planet AndAlso i > 0 AndAlso i < pattern.Length - 1)
+                        Dim h As Single = If(tall, PostnetHeightTall, PostnetHeightShort)
                         bars.Add(New RectangleF(i * (x + PostnetSpacing), height - h, x, h))
                     Next
                     width = pattern.Length * (x + PostnetSpacing) - PostnetSpacing

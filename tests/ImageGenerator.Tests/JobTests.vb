@@ -244,7 +244,7 @@ Public Class JobTests
                            about.btnOK.PerformClick()
                        End Sub)
         End Using
-        Assert.Equal("Version " & Application.ProductVersion, about.lblVersion.Text)
+        Assert.Equal("Version " & GetType(frmAbout).Assembly.GetCustomAttribute(Of AssemblyInformationalVersionAttribute)().InformationalVersion, about.lblVersion.Text)
         Assert.False(about.Visible)
     End Sub
 

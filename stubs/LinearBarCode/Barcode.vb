@@ -452,7 +452,7 @@ Namespace IDAutomation.Windows.Forms.LinearBarCode
             Dim records As New List(Of Integer())
             Dim brush As Integer? = Nothing
             Dim rectangle = Sub(color As Integer, x0 As Integer, y0 As Integer, x1 As Integer, y1 As Integer)
-                                If color <> brush.GetValueOrDefault() OrElse Not brush.HasValue Then
+                                If Not brush.HasValue OrElse brush.Value <> color Then
                                     If brush.HasValue Then records.Add({40, 12, 1})
                                     ' EMR_CREATEBRUSHINDIRECT takes a COLORREF, 0x00BBGGRR.
                                     records.Add({39, 24, 1, 0, ((color And &HFF) << 16) Or (color And &HFF00) Or ((color >> 16) And &HFF), 0})
@@ -461,9 +461,9 @@ Namespace IDAutomation.Windows.Forms.LinearBarCode
                                 End If
                                 records.Add({86, 44, x0, y0, x1, y1, 4, x0 Or (y0 << 16), x1 Or (y0 << 16), x1 Or (y1 << 16), x0 Or (y1 << 16)})
                             End Sub
-            records.Add({37, 12, &H80000008})   ' select the stock NULL_PEN
-            rectangle(argb(0), 0, 0, w, h)
             Dim background As Integer = argb(0)
+            records.Add({37, 12, &H80000008})   ' select the stock NULL_PEN
+            rectangle(background, 0, 0, w, h)
             For y As Integer = 0 To h - 1
                 Dim x As Integer = 0
                 While x < w

@@ -2,8 +2,9 @@ Imports System.Runtime.InteropServices
 
 ''' <summary>
 ''' Puts an enhanced metafile on the Windows clipboard through user32 and gdi32, where other
-''' programs can paste it; Clipboard.SetData cannot hand a metafile to them. Windows only: the
-''' DLLs do not exist under Mono.
+''' programs can paste it; Clipboard.SetData cannot hand a metafile to them. The DLLs do not exist
+''' under Mono: there Windows Forms' own clipboard keeps the copy, but hands no image to other
+''' programs.
 ''' </summary>
 Public Class ClipboardHelperFunctions
 
@@ -39,6 +40,10 @@ Public Class ClipboardHelperFunctions
     ''' owns.
     ''' </summary>
     Public Shared Function PutEnhMetafileOnClipboard(ByVal hWnd As IntPtr, ByVal mf As Imaging.Metafile) As Boolean
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Clipboard.SetDataObject(New DataObject(DataFormats.EnhancedMetafile, mf), True)
+            Return True
+        End If
         Dim result As Boolean = False
         Dim hEMF As IntPtr = mf.GetHenhmetafile()
         If Not hEMF.Equals(IntPtr.Zero) Then

@@ -1634,6 +1634,7 @@ Private Sub GetRegistryValues()
     Else
         Me.chkShowCheckDigit.Checked = False
     End If
+    Barcode.CheckCharacterInText = chkShowCheckDigit.Checked
 
     tempstring = CStr(newKey.GetValue("CharacterGrouping", Barcode.CharacterGrouping))
     Me.txtTextSpacing.Text = tempstring.ToString

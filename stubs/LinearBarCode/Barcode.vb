@@ -339,6 +339,9 @@ Namespace IDAutomation.Windows.Forms.LinearBarCode
         Private Function Render(ByVal dpi As Single) As Bitmap
             If dpi <= 0 Then dpi = 96
             Dim s As Single = dpi / 2.54F
+            ' Across the bars, one module is a whole number of pixels, so that readers can tell
+            ' narrow bars from wide ones.
+            Dim sx As Single = Math.Max(CSng(Math.Round(XDimensionCM * s)), 1) / XDimensionCM
             Dim bars As New List(Of RectangleF)
             Dim codeWidth, codeHeight As Single
             Dim text As String = Encode(bars, codeWidth, codeHeight)
@@ -368,15 +371,15 @@ Namespace IDAutomation.Windows.Forms.LinearBarCode
                 If CaptionBelow <> "" Then y += CaptionBottomSpace * s : bottomY = y : y += bottomSize.Height
                 y += TopMarginCM * s
 
-                Dim inner As Single = Math.Max(codeWidth * s, Math.Max(textSize.Width, Math.Max(topSize.Width, bottomSize.Width)))
+                Dim inner As Single = Math.Max(codeWidth * sx, Math.Max(textSize.Width, Math.Max(topSize.Width, bottomSize.Width)))
                 Dim width As Integer = CInt(Math.Ceiling(inner + 2 * (margin + bearerV)))
                 Dim image As New Bitmap(Math.Max(width, 1), Math.Max(CInt(Math.Ceiling(y)), 1))
                 image.SetResolution(dpi, dpi)
                 Using g As Graphics = Graphics.FromImage(image), barBrush As New SolidBrush(ForeColor), format As New StringFormat()
                     g.Clear(BackColor)
-                    Dim barsX As Single = bearerV + margin + (inner - codeWidth * s) / 2
+                    Dim barsX As Single = CSng(Math.Round(bearerV + margin + (inner - codeWidth * sx) / 2))
                     For Each bar As RectangleF In bars
-                        Dim x0 As Single = CSng(Math.Round(barsX + bar.Left * s)), x1 As Single = CSng(Math.Round(barsX + bar.Right * s))
+                        Dim x0 As Single = CSng(Math.Round(barsX + bar.Left * sx)), x1 As Single = CSng(Math.Round(barsX + bar.Right * sx))
                         g.FillRectangle(barBrush, x0, CSng(Math.Round(barsY + bar.Top * s)), Math.Max(x1 - x0, 1), CSng(Math.Round(bar.Height * s)))
                     Next
                     If bearerH > 0 Then

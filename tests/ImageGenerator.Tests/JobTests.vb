@@ -109,13 +109,18 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub CopyToClipboardAsBitmap()
+    Public Sub CopyToClipboardAsBitmapAndAsMetafile()
         Using form As TestForm = Start()
             ' Under Mono the clipboard tells what it holds, but does not hand an image back in-process.
             Clipboard.Clear()
             form.optBitmap.Checked = True
             form.btnCopy2Clip.PerformClick()
             Assert.True(Clipboard.ContainsImage())
+            ' The metafile copy runs to its end, where the preview is drawn anew.
+            Dim preview As Image = form.PicBox.Image
+            form.optIndMF.Checked = True
+            form.btnCopy2Clip.PerformClick()
+            Assert.NotSame(preview, form.PicBox.Image)
         End Using
     End Sub
 
@@ -194,8 +199,13 @@ Public Class JobTests
         Dim folder As String = NewFolder()
         Assert.Equal(0, RunProgram(folder, "ABC123 out.png"))
         Assert.Equal(0, RunProgram(folder, "DEF456"))
-        Assert.InRange(BarCount(Path.Combine(folder, "out.png")), 20, 40)
         Assert.Equal(ImageFormat.Jpeg, Image.FromFile(Path.Combine(folder, "DEF456.jpeg")).RawFormat)
+        ' A reader decodes what was written.
+        For Each pair As String() In {({"out.png", "ABC123"}), ({"DEF456.jpeg", "DEF456"})}
+            Using image As Bitmap = Raster(Path.Combine(folder, pair(0)))
+                Assert.Equal(pair(1), New ZXing.BarcodeReader().Decode(image)?.Text)
+            End Using
+        Next
     End Sub
 
     <Fact>
@@ -215,7 +225,8 @@ Public Class JobTests
         Assert.Equal(0, RunProgram(folder, "LOADVALUES+settings.xml+ABC123+out.png"))
         Assert.Equal(0, RunProgram(folder, "LOADVALUES+settings.xml+CREATEBARCODES+list.txt"))
         Assert.InRange(BarCount(Path.Combine(folder, "out.png")), 20, 40)
-        Assert.InRange(SizeOf(Path.Combine(folder, "out.png")).Width, 380, 420)
+        ' At 300 DPI, 101 modules of 4 pixels and the two margins.
+        Assert.InRange(SizeOf(Path.Combine(folder, "out.png")).Width, 450, 455)
         Assert.True(File.Exists(Path.Combine(folder, "1-ONE-300DPI.gif")))
     End Sub
 
@@ -223,13 +234,15 @@ Public Class JobTests
     Public Sub SettingsWrittenOnClosingComeBackInANewWindow()
         Using form As TestForm = Start()
             form.txtDataToEncode.Text = "KEPT"
-            form.cboSymbology.SelectedItem = "EAN8"
+            form.cboSymbology.SelectedItem = "CODE39"
+            form.chkShowCheckDigit.Checked = True
             form.mnuSetToInches.PerformClick()
             form.Close()
         End Using
         Using form As TestForm = Start(keepSettings:=True)
             Assert.Equal("KEPT", form.txtDataToEncode.Text)
-            Assert.Equal("EAN8", form.cboSymbology.SelectedItem)
+            Assert.Equal("CODE39", form.cboSymbology.SelectedItem)
+            Assert.True(form.Barcode.CheckCharacterInText)
             Assert.True(form.mnuSetToInches.Checked)
         End Using
     End Sub

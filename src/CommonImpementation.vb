@@ -56,9 +56,11 @@ Public Class CommonImpementation
 
     ''' <summary>
     ''' Registry errors are swallowed so closing is never blocked. mnuExit_Click does the same
-    ''' before exiting.
+    ''' before exiting. A command-line run exits before the stored settings are read, so it leaves
+    ''' them as they are.
     ''' </summary>
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If Not Command() = "" Then Exit Sub
         Try
             SetRegistryValues()
         Catch
@@ -102,7 +104,7 @@ Public Class CommonImpementation
                     ' Resolution is forced to Custom and the DPI is reread from the text box at
                     ' save time, so the file uses the DPI on screen.
                     Barcode.Resolution = Resolutions.Custom
-                    Barcode.ResolutionCustomDPI = txtImageDPI.Text
+                    Barcode.ResolutionCustomDPI = Val(txtImageDPI.Text)
                     TempFileNumber += 1
                     LastSaveDirectory = IO.Path.GetDirectoryName(saveFileDialog1.FileName)
                     Select Case saveFileDialog1.FilterIndex
@@ -185,7 +187,7 @@ Public Class CommonImpementation
             If (Val(txtXCM.Text) > 0) Then
                 Dim Temp As Double = Val(txtXCM.Text)
                 Temp = Temp / 1000
-                Resultstring = ConvertInchestoCM(Format(Temp, "#.###").ToString)
+                Resultstring = ConvertInchestoCM(Temp.ToString("#.###", CultureInfo.InvariantCulture))
                 txtXCM.Text = Resultstring
             End If
 
@@ -205,7 +207,7 @@ Public Class CommonImpementation
                 Dim Results As String = ConvertInchestoCM(txtBarHeight.Text)
                 ' Bar height is kept to 2 decimals. For example, 0.333 in gives ".846" cm, which
                 ' becomes 0.85.
-                txtBarHeight.Text = Math.Round(Convert.ToDouble(Results), 2).ToString
+                txtBarHeight.Text = Math.Round(Val(Results), 2).ToString(CultureInfo.InvariantCulture)
             End If
 
 
@@ -243,7 +245,7 @@ Public Class CommonImpementation
                 ' The mils value is derived from a 3-decimal inch value, so it has whole-mil
                 ' steps. For example, 0.03 cm gives ".012" in, which becomes 12.
                 Resultstring = ConvertCMtoInches(txtXCM.Text)
-                Dim Temp3 As Double = Val(Resultstring * 1000)
+                Dim Temp3 As Double = Val(Resultstring) * 1000
                 Temp3 = Math.Round(Temp3, 2)
                 txtXCM.Text = Format(Temp3, "#.###").ToString
             End If
@@ -251,38 +253,38 @@ Public Class CommonImpementation
             If (Val(txtTopMargin.Text) > 0) Then
                 ' ConvertCMtoInches already keeps 3 decimals; this reparses it. For example, 1 cm
                 ' becomes 0.394.
-                Dim Results As String = Math.Round(Convert.ToDouble(ConvertCMtoInches(txtTopMargin.Text)), 3).ToString
+                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtTopMargin.Text)), 3).ToString(CultureInfo.InvariantCulture)
                 txtTopMargin.Text = Results
             End If
 
             If (Val(txtLeftMargin.Text) > 0) Then
-                Dim Results As String = Math.Round(Convert.ToDouble(ConvertCMtoInches(txtLeftMargin.Text)), 3).ToString
+                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtLeftMargin.Text)), 3).ToString(CultureInfo.InvariantCulture)
                 txtLeftMargin.Text = Results
             End If
 
             If (Val(txtBarHeight.Text) > 0) Then
-                Dim Results As String = Math.Round(Convert.ToDouble(ConvertCMtoInches(txtBarHeight.Text)), 3).ToString
+                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtBarHeight.Text)), 3).ToString(CultureInfo.InvariantCulture)
                 txtBarHeight.Text = Results
             End If
 
 
             If (Val(txtTextMargin.Text) > 0) Then
-                Dim Results As String = Math.Round(Convert.ToDouble(ConvertCMtoInches(txtTextMargin.Text)), 3).ToString
+                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtTextMargin.Text)), 3).ToString(CultureInfo.InvariantCulture)
                 txtTextMargin.Text = Results
             End If
 
             If (Val(txtShortBar.Text) > 0) Then
-                Dim Results As String = Math.Round(Convert.ToDouble(ConvertCMtoInches(txtShortBar.Text)), 3).ToString
+                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtShortBar.Text)), 3).ToString(CultureInfo.InvariantCulture)
                 txtShortBar.Text = Results
             End If
 
             If (Val(txtUpperSpace.Text) > 0) Then
-                Dim Results As String = Math.Round(Convert.ToDouble(ConvertCMtoInches(txtUpperSpace.Text)), 3).ToString
+                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtUpperSpace.Text)), 3).ToString(CultureInfo.InvariantCulture)
                 txtUpperSpace.Text = Results
             End If
 
             If (Val(txtBottomSpace.Text) > 0) Then
-                Dim Results As String = Math.Round(Convert.ToDouble(ConvertCMtoInches(txtBottomSpace.Text)), 3).ToString
+                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtBottomSpace.Text)), 3).ToString(CultureInfo.InvariantCulture)
                 txtBottomSpace.Text = Results
             End If
         End If
@@ -448,7 +450,7 @@ Private Sub txtBottomSpace_TextChanged(ByVal sender As System.Object, ByVal e As
         If mnuSetToMetric.Checked = True Then
             Barcode.CaptionBottomSpace = Val(txtBottomSpace.Text)
         Else
-            Barcode.CaptionBottomSpace = ConvertInchestoCM(txtBottomSpace.Text)
+            Barcode.CaptionBottomSpace = Val(ConvertInchestoCM(txtBottomSpace.Text))
         End If
     ElseIf Val(txtBottomSpace.Text) = 0 Then
         Barcode.CaptionBottomSpace = "0"
@@ -462,7 +464,7 @@ Private Sub txtUpperSpace_TextChanged(ByVal sender As System.Object, ByVal e As 
         If mnuSetToMetric.Checked = True Then
             Barcode.CaptionTopSpace = Val(txtUpperSpace.Text)
         Else
-            Barcode.CaptionTopSpace = ConvertInchestoCM(txtUpperSpace.Text)
+            Barcode.CaptionTopSpace = Val(ConvertInchestoCM(txtUpperSpace.Text))
         End If
     ElseIf Val(txtUpperSpace.Text) = 0 Then
         Barcode.CaptionTopSpace = "0"
@@ -570,7 +572,7 @@ Private Sub txtLeftMargin_TextChanged(ByVal sender As System.Object, ByVal e As 
         If mnuSetToMetric.Checked = True Then
             Barcode.LeftMarginCM = Val(txtLeftMargin.Text)
         Else
-            Barcode.LeftMarginCM = ConvertInchestoCM(txtLeftMargin.Text)
+            Barcode.LeftMarginCM = Val(ConvertInchestoCM(txtLeftMargin.Text))
         End If
     ElseIf Val(txtLeftMargin.Text) = 0 Then
         Barcode.LeftMarginCM = "0"
@@ -584,7 +586,7 @@ Private Sub txtTopMargin_TextChanged(ByVal sender As System.Object, ByVal e As S
         If mnuSetToMetric.Checked = True Then
             Barcode.TopMarginCM = Val(txtTopMargin.Text)
         Else
-            Barcode.TopMarginCM = ConvertInchestoCM(txtTopMargin.Text)
+            Barcode.TopMarginCM = Val(ConvertInchestoCM(txtTopMargin.Text))
         End If
     ElseIf Val(txtTopMargin.Text) = 0 Then
         Barcode.TopMarginCM = "0"
@@ -605,7 +607,7 @@ Private Sub txtXCM_TextChanged(ByVal sender As System.Object, ByVal e As System.
     Else
         Dim Temp As Double = Val(txtXCM.Text)
         Temp = Math.Round(Temp / 1000, 3)
-        Dim Result As String = ConvertInchestoCM(Format(Temp, "#.###").ToString)
+        Dim Result As String = ConvertInchestoCM(Temp.ToString("#.###", CultureInfo.InvariantCulture))
         Barcode.XDimensionCM = Val(Result)
     End If
     PicBox.Image = getImage()
@@ -641,7 +643,7 @@ Private Sub txtBarHeight_TextChanged(ByVal sender As System.Object, ByVal e As S
         If mnuSetToMetric.Checked = True Then
             Barcode.BarHeightCM = Val(txtBarHeight.Text)
         Else
-            Barcode.BarHeightCM = ConvertInchestoCM(txtBarHeight.Text)
+            Barcode.BarHeightCM = Val(ConvertInchestoCM(txtBarHeight.Text))
         End If
         PicBox.Image = getImage()
     End If
@@ -666,7 +668,7 @@ Private Sub txtTextMargin_TextChanged(ByVal sender As System.Object, ByVal e As 
         If mnuSetToMetric.Checked = True Then
             Barcode.TextMarginCM = (Val(txtTextMargin.Text))
         Else
-            Barcode.TextMarginCM = ConvertInchestoCM(txtTextMargin.Text)
+            Barcode.TextMarginCM = Val(ConvertInchestoCM(txtTextMargin.Text))
         End If
     ElseIf (Val(txtTextMargin.Text)) = 0 Then
         Barcode.TextMarginCM = "0"
@@ -727,16 +729,17 @@ End Function
 
 #Region "Unit conversions"
 ''' <summary>
-''' Val reads only a leading number and always treats '.' as the decimal point. The "#.###" format
-''' drops leading and trailing zeros and gives an empty string for 0. For example, "1" becomes
-''' ".394", "2.54" becomes "1", and "0" becomes "". Val("") is 0, so zero survives a round trip.
+''' Val reads only a leading number and always treats '.' as the decimal point, so the result is
+''' written with '.' too, whatever the culture. The "#.###" format drops leading and trailing zeros
+''' and gives an empty string for 0. For example, "1" becomes ".394", "2.54" becomes "1", and "0"
+''' becomes "". Val("") is 0, so zero survives a round trip.
 ''' </summary>
 Protected Function ConvertCMtoInches(ByVal inputCM As String) As String
     Try
         Dim tempInches As Double
         tempInches = Val(inputCM)
         tempInches = tempInches / 2.54
-        ConvertCMtoInches = Format(tempInches, "#.###").ToString
+        ConvertCMtoInches = tempInches.ToString("#.###", CultureInfo.InvariantCulture)
     Catch ex As System.Exception
         ConvertCMtoInches = inputCM
     End Try
@@ -748,7 +751,7 @@ Protected Function ConvertInchestoCM(ByVal inputIN As String) As String
         Dim tempCM As Double
         tempCM = Val(inputIN)
         tempCM = tempCM * 2.54
-        ConvertInchestoCM = Format(tempCM, "#.###").ToString
+        ConvertInchestoCM = tempCM.ToString("#.###", CultureInfo.InvariantCulture)
     Catch ex As System.Exception
         ConvertInchestoCM = inputIN
     End Try
@@ -774,7 +777,7 @@ Private Sub LoadExecuteDataToEncode(ByRef NameFile As String)
     Dim Filename As String = ""
     Dim sDirectoryName As String = ""
     Dim FileCounter As Integer = 1
-    Dim FileReader As StreamReader
+    Dim FileReader As StreamReader = Nothing
 
     Dim openFileDialog1 As New OpenFileDialog()
     Dim fExtension, fAttribs As String
@@ -839,16 +842,16 @@ Private Sub LoadExecuteDataToEncode(ByRef NameFile As String)
 
                     saveFileDialog1 = New SaveFileDialog()
                     imagename = Mid(txtDataToEncode.Text, 1, 60)
-                    ' A fresh SaveFileDialog has its default FilterIndex, so every data line
-                    ' resets LastSaveExtension to that default.
-                    LastSaveExtension = saveFileDialog1.FilterIndex
+                    ' The fresh SaveFileDialog takes the remembered save format, so the batch
+                    ' leaves LastSaveExtension as it was.
+                    saveFileDialog1.FilterIndex = LastSaveExtension
                     sDirectoryName = IO.Path.GetDirectoryName(IO.Path.GetFullPath(Filename))
 
                     saveFileDialog1.InitialDirectory = sDirectoryName
                     ' FileCounter counts only data lines, so IMAGE: lines do not leave gaps in the
                     ' numbering.
                     Barcode.SaveImageAs(sDirectoryName & "\" & FileCounter & "-" & filterData(imagename) & "-" & Format((Convert.ToDouble(Barcode.ResolutionCustomDPI)), "###") & "DPI" & fExtension, BF)
-                    LastSaveExtension = saveFileDialog1.FilterIndex
+                    saveFileDialog1.FilterIndex = LastSaveExtension
                     FileCounter = FileCounter + 1
                     imagename = ""
                 Else
@@ -894,6 +897,7 @@ Private Sub LoadExecuteDataToEncode(ByRef NameFile As String)
             Loop
             FileReader.Close()
         Catch ex As Exception
+            If FileReader IsNot Nothing Then FileReader.Close()
         End Try
     End If
     FileCounter = 1
@@ -1139,7 +1143,7 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
     ' Loads settings from an XML file. Text boxes are set rather than the barcode directly, so
     ' their TextChanged handlers apply the values.
     Dim FileName As String = ""
-    Dim Reader As XmlTextReader
+    Dim Reader As XmlTextReader = Nothing
     Dim openFileDialog1 As New OpenFileDialog()
     Dim VarsCMDImageGen() As String
 
@@ -1204,8 +1208,8 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
                     Case "ImageResolution"
                         txtImageDPI.Text = Reader.ReadElementString("ImageResolution")
                         Barcode.Resolution = Resolutions.Custom
-                        ' Only XmlException is caught below. A conversion failure such as CSng on
-                        ' non-numeric text propagates to the caller.
+                        ' A conversion failure such as CSng on non-numeric text is caught below,
+                        ' as a malformed file is.
                         Barcode.ResolutionCustomDPI = CSng(txtImageDPI.Text)
                     Case "LastSaveDirectory"
                         LastSaveDirectory = Reader.ReadElementString("LastSaveDirectory")
@@ -1276,7 +1280,8 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
 
             Loop
             Reader.Close()
-        Catch ex As XmlException
+        Catch ex As Exception
+            If Reader IsNot Nothing Then Reader.Close()
             MessageBox.Show("Problem loading file:" + FileName)
         End Try
     End If
@@ -1347,7 +1352,7 @@ End Sub
 ''' </summary>
 Private Sub SaveXMLFile(ByVal NameFile As String, Optional ByRef VCARD As Boolean = False, Optional ByRef DTE As Boolean = False, Optional ByRef Common As Boolean = False)
     Dim FileName As String = ""
-    Dim Writer As XmlTextWriter
+    Dim Writer As XmlTextWriter = Nothing
 
     Try
 
@@ -1442,6 +1447,7 @@ Private Sub SaveXMLFile(ByVal NameFile As String, Optional ByRef VCARD As Boolea
             Writer.Flush()
             Writer.Close()
         Catch
+            If Writer IsNot Nothing Then Writer.Close()
             MessageBox.Show("An error occured while trying to save the file.  Please ensure the filename is properly formatted for the operating system.")
 
         End Try
@@ -1465,7 +1471,8 @@ Private Sub GetRegistryValues()
     ' so PartialSubKey and CompleteSubKey must name the same location. Every GetValue falls back
     ' to the barcode's current property, so a missing value keeps the control's default.
     Dim newKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software", True)
-    newKey.CreateSubKey(PartialSubKey)
+    newKey.CreateSubKey(PartialSubKey).Close()
+    newKey.Close()
     newKey = Registry.CurrentUser.OpenSubKey(CompleteSubKey, True)
     Dim tempstring As String
 
@@ -1673,7 +1680,7 @@ Private Sub GetRegistryValues()
     tempstring = CStr(newKey.GetValue("ImageResolution", Barcode.ResolutionCustomDPI.ToString))
     Me.txtImageDPI.Text = tempstring
     Barcode.Resolution = Resolutions.Custom
-    Barcode.ResolutionCustomDPI = CSng(tempstring)
+    Barcode.ResolutionCustomDPI = Val(tempstring)
 
     tempstring = CStr(newKey.GetValue("Orientation", Barcode.RotationAngle.ToString))
     Select Case tempstring
@@ -1965,6 +1972,8 @@ Public Sub SetRegistryValues()
     newKey.SetValue("SelectedTab", CStr(Me.TabControl1.SelectedIndex))
 
     newKey.Close()
+    newPartialKey.Close()
+    softwareKey.Close()
 End Sub
 
 ''' <summary>

@@ -1317,7 +1317,7 @@ Partial Class Form1
         'mnuExit
         '
         Me.mnuExit.Index = 6
-        Me.mnuExit.Shortcut = System.Windows.Forms.Shortcut.CtrlX
+        Me.mnuExit.Shortcut = System.Windows.Forms.Shortcut.CtrlQ
         Me.mnuExit.Text = "E&xit"
         '
         'MenuItem2

@@ -56,7 +56,7 @@ Public Class LinearSpecific
 
             Else
                 ' In inch mode the text is converted, since the property takes centimetres.
-                Barcode.PostnetHeightShort = ConvertInchestoCM(Me.txtShortBar.Text)
+                Barcode.PostnetHeightShort = Val(ConvertInchestoCM(Me.txtShortBar.Text))
 
             End If
         Else

@@ -159,6 +159,14 @@ Public Class JobTests
             Assert.Equal(".028", form.txtXCM.Text)
             Assert.Equal("1", form.txtBarHeight.Text)
             Assert.Equal(0.028F, form.Barcode.XDimensionCM)
+            ' With a decimal comma in the culture the boxes still hold what Val reads.
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            form.mnuSetToInches.PerformClick()
+            Assert.Equal("0.394", form.txtBarHeight.Text)
+            Assert.Equal(0.028F, form.Barcode.XDimensionCM)
+            form.mnuSetToMetric.PerformClick()
+            Assert.Equal(".028", form.txtXCM.Text)
+            Assert.Equal(1.0F, form.Barcode.BarHeightCM)
         End Using
     End Sub
 
@@ -237,10 +245,14 @@ Public Class JobTests
             form.cboSymbology.SelectedItem = "CODE39"
             form.chkShowCheckDigit.Checked = True
             form.mnuSetToInches.PerformClick()
+            form.txtImageDPI.Text = "300dpi"
+            ' The cut key is left to the text boxes.
+            Assert.False(CBool(GetType(Form).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {New Message(), Keys.Control Or Keys.X})))
             form.Close()
         End Using
         Using form As TestForm = Start(keepSettings:=True)
             Assert.Equal("KEPT", form.txtDataToEncode.Text)
+            Assert.Equal(300.0F, form.Barcode.ResolutionCustomDPI)
             Assert.Equal("CODE39", form.cboSymbology.SelectedItem)
             Assert.True(form.Barcode.CheckCharacterInText)
             Assert.True(form.mnuSetToInches.Checked)

@@ -851,7 +851,6 @@ Private Sub LoadExecuteDataToEncode(ByRef NameFile As String)
                     ' FileCounter counts only data lines, so IMAGE: lines do not leave gaps in the
                     ' numbering.
                     Barcode.SaveImageAs(sDirectoryName & "\" & FileCounter & "-" & filterData(imagename) & "-" & Format((Convert.ToDouble(Barcode.ResolutionCustomDPI)), "###") & "DPI" & fExtension, BF)
-                    saveFileDialog1.FilterIndex = LastSaveExtension
                     FileCounter = FileCounter + 1
                     imagename = ""
                 Else

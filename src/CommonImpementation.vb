@@ -245,9 +245,9 @@ Public Class CommonImpementation
                 ' The mils value is derived from a 3-decimal inch value, so it has whole-mil
                 ' steps. For example, 0.03 cm gives ".012" in, which becomes 12.
                 Resultstring = ConvertCMtoInches(txtXCM.Text)
-                Dim Temp3 As Double = Val(Resultstring) * 1000
-                Temp3 = Math.Round(Temp3, 2)
-                txtXCM.Text = Format(Temp3, "#.###").ToString
+                Dim Mils As Double = Val(Resultstring) * 1000
+                Mils = Math.Round(Mils, 2)
+                txtXCM.Text = Format(Mils, "#.###").ToString
             End If
 
             If (Val(txtTopMargin.Text) > 0) Then
@@ -717,11 +717,11 @@ Function filterData(ByVal DataToFilter As String) As String
     Dim firstStr As String = ""
     myCharArray = DataToFilter.ToCharArray
 
-    For mp_pin_cntr As Integer = 0 To DataToFilter.Length - 1
-        If ((myCharArray(mp_pin_cntr) >= "0"c And myCharArray(mp_pin_cntr) <= "9"c) Or (myCharArray(mp_pin_cntr) >= "A"c And myCharArray(mp_pin_cntr) <= "Z"c) Or (myCharArray(mp_pin_cntr) >= "a"c And myCharArray(mp_pin_cntr) <= "z"c)) Then
-            firstStr &= myCharArray(mp_pin_cntr)
+    For charIndex As Integer = 0 To DataToFilter.Length - 1
+        If ((myCharArray(charIndex) >= "0"c And myCharArray(charIndex) <= "9"c) Or (myCharArray(charIndex) >= "A"c And myCharArray(charIndex) <= "Z"c) Or (myCharArray(charIndex) >= "a"c And myCharArray(charIndex) <= "z"c)) Then
+            firstStr &= myCharArray(charIndex)
         End If
-    Next mp_pin_cntr
+    Next charIndex
 
     filterData = firstStr
 
@@ -911,8 +911,8 @@ Private Sub CommonLoad(Optional ByRef SuppressChange As Boolean = True)
 
     Dim s As String
     Dim ResultSp() As String
-    Dim NumPasses As String
-    Dim SplitAgainOne() As String
+    Dim CommandName As String
+    Dim OutNameParts() As String
     Dim FileName As String
 
     ' A non-empty command line runs the tool without showing the window, and the application exits
@@ -962,27 +962,27 @@ Private Sub CommonLoad(Optional ByRef SuppressChange As Boolean = True)
     cboRotation.Items.Add("180 Degrees")
     cboRotation.Items.Add("270 Degrees")
 
-    Dim SplitCharacter1 As String
+    Dim SplitCharacter As String
 
-    SplitCharacter1 = "+"
+    SplitCharacter = "+"
     ' The command line is split on '+' into at most four parts, so a fourth part keeps any further
     ' '+'. Accepted forms are CREATEBARCODES+list.txt,
     ' LOADVALUES+settings.xml+CREATEBARCODES+list.txt, LOADVALUES+settings.xml+data+out.png, and
     ' anything else, which is read as "data [outfile]". An empty command still yields one empty
     ' element, so ResultSp(0) always exists.
-    ResultSp = s.Split(SplitCharacter1.ToCharArray(), 4)
-    NumPasses = ResultSp(0).ToUpper
+    ResultSp = s.Split(SplitCharacter.ToCharArray(), 4)
+    CommandName = ResultSp(0).ToUpper
     If Not s = "" Then
         Try
             Me.Visible = False
             Me.ShowInTaskbar = False
 
-            If NumPasses = "CREATEBARCODES" Then
+            If CommandName = "CREATEBARCODES" Then
                 CMDAPP = 1
                 Me.Visible = False
                 FileName = ResultSp(1)
                 LoadExecuteDataToEncode(FileName)
-            ElseIf NumPasses = "LOADVALUES" Then
+            ElseIf CommandName = "LOADVALUES" Then
                 Me.Visible = False
                 Me.ShowInTaskbar = False
                 CMDAPP = 1
@@ -998,16 +998,16 @@ Private Sub CommonLoad(Optional ByRef SuppressChange As Boolean = True)
                     Barcode.DataToEncode = ResultSp(2)
                     Try
                         ' An empty output name falls back to the data itself. A name with no dot
-                        ' then has no SplitAgainOne(1), so it throws and reaches the catch below.
+                        ' then has no OutNameParts(1), so it throws and reaches the catch below.
                         If ResultSp(3) = "" Then
                             ResultSp(3) = ResultSp(2)
                         End If
 
-                        SplitCharacter1 = "."
-                        SplitAgainOne = ResultSp(3).Split(SplitCharacter1.ToCharArray(), 2)
-                        Dim ImageGen As Object = SplitAgainOne(1).ToUpper
+                        SplitCharacter = "."
+                        OutNameParts = ResultSp(3).Split(SplitCharacter.ToCharArray(), 2)
+                        Dim ImageType As String = OutNameParts(1).ToUpper
                         Try
-                            Select Case CStr(ImageGen)
+                            Select Case ImageType
                                 Case "JPEG"
                                     Barcode.SaveImageAs(ResultSp(3), ImageFormat.Jpeg)
 
@@ -1052,24 +1052,24 @@ Private Sub CommonLoad(Optional ByRef SuppressChange As Boolean = True)
                     End Try
                 End If
 
-            ElseIf Not NumPasses = "LOADVALUES" Or Not NumPasses = "CREATEBARCODES" Then
-                SplitCharacter1 = " "
-                Dim FileitemList() As String = s.Split(SplitCharacter1.ToCharArray(), 2)
+            ElseIf Not CommandName = "LOADVALUES" Or Not CommandName = "CREATEBARCODES" Then
+                SplitCharacter = " "
+                Dim FileitemList() As String = s.Split(SplitCharacter.ToCharArray(), 2)
                 Barcode.DataToEncode = FileitemList(0)
                 Dim intcount As Integer
                 Dim nameParts() As String
                 Dim ImageType As String
                 Dim aname As String
-                SplitCharacter1 = "."
+                SplitCharacter = "."
                 If FileitemList.Length > 1 Then
                     intcount = 1
                     ' A name that starts with '.' is split at every dot, so the type is the text
                     ' after the last dot. Any other name is split once at the first dot, so
                     ' "my.file.png" gives type "FILE.PNG", which falls to the JPEG case.
                     If FileitemList(intcount).Substring(0, 1) <> "." Then
-                        nameParts = FileitemList(intcount).Split(SplitCharacter1.ToCharArray(), 2)
+                        nameParts = FileitemList(intcount).Split(SplitCharacter.ToCharArray(), 2)
                     Else
-                        nameParts = FileitemList(intcount).Split(SplitCharacter1.ToCharArray())
+                        nameParts = FileitemList(intcount).Split(SplitCharacter.ToCharArray())
                     End If
                     ImageType = nameParts((nameParts.Length - 1)).ToUpper
                     aname = FileitemList(intcount)
@@ -1462,7 +1462,7 @@ Private Sub GetRegistryValues()
     ' Open the key, creating it if it does not exist, for writing.
 
     Dim SelectedIndex As Integer
-    Dim FontSize As String
+    Dim FontName As String
     Dim NewFontSize As Double
     Dim bRetVal As Boolean
 
@@ -1611,13 +1611,13 @@ Private Sub GetRegistryValues()
         Me.chkTextAbove.Checked = False
     End If
 
-    ' FontSize holds the font name here. The size is read separately below.
-    FontSize = CStr(newKey.GetValue("HRTextFontName", Barcode.Font.Name))
-    Me.lblHRTextFont.Text = FontSize
+    ' The font name and its size are stored as two values.
+    FontName = CStr(newKey.GetValue("HRTextFontName", Barcode.Font.Name))
+    Me.lblHRTextFont.Text = FontName
     tempstring = CStr(newKey.GetValue("HRTextFontSize", Barcode.Font.Size))
     NewFontSize = Convert.ToDouble(tempstring)
     Me.lblHRTextFont.Text = lblHRTextFont.Text & ", " & tempstring.ToString
-    Barcode.Font = New Font(FontSize, CSng(NewFontSize))
+    Barcode.Font = New Font(FontName, CSng(NewFontSize))
 
     tempstring = CStr(newKey.GetValue("HRTextColor", Barcode.TextFontColor.ToArgb))
     Me.lblHRTextColor.ForeColor = Color.FromArgb((Convert.ToInt32(tempstring)))
@@ -1762,16 +1762,16 @@ Private Sub GetRegistryValues()
     Barcode.BackColor = Color.FromArgb((Convert.ToInt32(tempstring)))
 
 
-    FontSize = CStr(newKey.GetValue("CaptionFontNameAbove", Barcode.CaptionFontAbove.Name))
+    FontName = CStr(newKey.GetValue("CaptionFontNameAbove", Barcode.CaptionFontAbove.Name))
     tempstring = CStr(newKey.GetValue("CaptionFontSizeAbove", Barcode.CaptionFontAbove.Size))
     NewFontSize = Convert.ToDouble(tempstring)
-    Barcode.CaptionFontAbove = New Font(FontSize, CSng(NewFontSize))
+    Barcode.CaptionFontAbove = New Font(FontName, CSng(NewFontSize))
     ToolTip1.SetToolTip(cmdCaptionFont, "Sets the font of the top caption. Currently font is " & Barcode.CaptionFontAbove.Name & ", " & Barcode.CaptionFontAbove.Size)
 
-    FontSize = CStr(newKey.GetValue("CaptionFontNameBelow", Barcode.CaptionFontBelow.Name))
+    FontName = CStr(newKey.GetValue("CaptionFontNameBelow", Barcode.CaptionFontBelow.Name))
     tempstring = CStr(newKey.GetValue("CaptionFontSizeBelow", Barcode.CaptionFontBelow.Size))
     NewFontSize = Convert.ToDouble(tempstring)
-    Barcode.CaptionFontBelow = New Font(FontSize, CSng(NewFontSize))
+    Barcode.CaptionFontBelow = New Font(FontName, CSng(NewFontSize))
     ToolTip1.SetToolTip(cmdSetBottomCaptionFont, "Sets the font of the bottom caption. Currently font is " & Barcode.CaptionFontBelow.Name & ", " & Barcode.CaptionFontBelow.Size)
 
     ' Window size and position are stored as text and parsed back here.
@@ -1981,10 +1981,10 @@ End Sub
 ''' </summary>
 Public Function IsWesternLangSetting() As Boolean
     Dim tCurr As System.Threading.Thread = System.Threading.Thread.CurrentThread
-    Dim tUICI As System.Globalization.CultureInfo = tCurr.CurrentCulture
+    Dim tCulture As System.Globalization.CultureInfo = tCurr.CurrentCulture
     Dim bRetVal As Boolean = False
 
-    If tUICI.EnglishName.Equals("English (United States)") Then
+    If tCulture.EnglishName.Equals("English (United States)") Then
         bRetVal = True
     End If
     Return bRetVal

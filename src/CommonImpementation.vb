@@ -83,7 +83,7 @@ Public Class CommonImpementation
             ' the DPI formatted with "###", and then cuts the whole string to 60 characters. For
             ' example, data "AB-12 3" at 300 DPI gives "AB123-300DPI". A very long data value can
             ' cut off the DPI suffix.
-            saveFileDialog1.FileName = Mid(filterData(txtDataToEncode.Text) + "-" + Format((Convert.ToDouble(Barcode.ResolutionCustomDPI)), "###") + "DPI", 1, 60)
+            saveFileDialog1.FileName = Mid(filterData(txtDataToEncode.Text) + "-" + Format(Convert.ToDouble(Barcode.ResolutionCustomDPI), "###") + "DPI", 1, 60)
             saveFileDialog1.Filter = "JPEG Image|*.jpeg| TIFF Image|*.tiff| Bitmap Image|*.bmp| PNG Image|*.png| WMF Image|*.wmf| EMF Image|*.emf| EXIF Image|*.exif| GIF Image|*.gif| 1 Bit per pixel BMP|*.bmp"
             saveFileDialog1.Title = "Save an Image File"
             If System.IO.Directory.Exists(LastSaveDirectory) Then
@@ -91,7 +91,7 @@ Public Class CommonImpementation
             End If
         Catch
             MessageBox.Show("An error occured while trying to save.  Please ensure the filename is properly formatted for the operating system.")
-            saveFileDialog1.FileName = "-" + Format((Convert.ToDouble(Barcode.ResolutionCustomDPI)), "###") + "DPI"
+            saveFileDialog1.FileName = "-" + Format(Convert.ToDouble(Barcode.ResolutionCustomDPI), "###") + "DPI"
             saveFileDialog1.Filter = " JPEG Image|*.jpeg| TIFF Image|*.tiff| Bitmap Image|*.bmp| PNG Image|*.png| WMF Image|*.wmf| EMF Image|*.emf| EXIF Image|*.exif| GIF Image|*.gif| 1 Bit per pixel BMP|*.bmp"
             saveFileDialog1.Title = "Save an Image File"
             If System.IO.Directory.Exists(LastSaveDirectory) Then
@@ -194,13 +194,11 @@ Public Class CommonImpementation
             ' Only positive values are converted. Zero and text that Val reads as 0 are left as
             ' typed.
             If (Val(txtTopMargin.Text) > 0) Then
-                Dim Results As String = ConvertInchestoCM(txtTopMargin.Text)
-                txtTopMargin.Text = Results
+                txtTopMargin.Text = ConvertInchestoCM(txtTopMargin.Text)
             End If
 
             If (Val(txtLeftMargin.Text) > 0) Then
-                Dim Results As String = ConvertInchestoCM(txtLeftMargin.Text)
-                txtLeftMargin.Text = Results
+                txtLeftMargin.Text = ConvertInchestoCM(txtLeftMargin.Text)
             End If
 
             If (Val(txtBarHeight.Text) > 0) Then
@@ -212,23 +210,19 @@ Public Class CommonImpementation
 
 
             If (Val(txtTextMargin.Text) > 0) Then
-                Dim Results As String = ConvertInchestoCM(txtTextMargin.Text)
-                txtTextMargin.Text = Results
+                txtTextMargin.Text = ConvertInchestoCM(txtTextMargin.Text)
             End If
 
             If (Val(txtShortBar.Text) > 0) Then
-                Dim Results As String = ConvertInchestoCM(txtShortBar.Text)
-                txtShortBar.Text = Results
+                txtShortBar.Text = ConvertInchestoCM(txtShortBar.Text)
             End If
 
             If (Val(txtUpperSpace.Text) > 0) Then
-                Dim Results As String = ConvertInchestoCM(txtUpperSpace.Text)
-                txtUpperSpace.Text = Results
+                txtUpperSpace.Text = ConvertInchestoCM(txtUpperSpace.Text)
             End If
 
             If (Val(txtBottomSpace.Text) > 0) Then
-                Dim Results As String = ConvertInchestoCM(txtBottomSpace.Text)
-                txtBottomSpace.Text = Results
+                txtBottomSpace.Text = ConvertInchestoCM(txtBottomSpace.Text)
             End If
 
         End If
@@ -247,45 +241,38 @@ Public Class CommonImpementation
                 Resultstring = ConvertCMtoInches(txtXCM.Text)
                 Dim Mils As Double = Val(Resultstring) * 1000
                 Mils = Math.Round(Mils, 2)
-                txtXCM.Text = Format(Mils, "#.###").ToString
+                txtXCM.Text = Format(Mils, "#.###")
             End If
 
             If (Val(txtTopMargin.Text) > 0) Then
                 ' ConvertCMtoInches already keeps 3 decimals; this reparses it. For example, 1 cm
                 ' becomes 0.394.
-                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtTopMargin.Text)), 3).ToString(CultureInfo.InvariantCulture)
-                txtTopMargin.Text = Results
+                txtTopMargin.Text = Math.Round(Val(ConvertCMtoInches(txtTopMargin.Text)), 3).ToString(CultureInfo.InvariantCulture)
             End If
 
             If (Val(txtLeftMargin.Text) > 0) Then
-                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtLeftMargin.Text)), 3).ToString(CultureInfo.InvariantCulture)
-                txtLeftMargin.Text = Results
+                txtLeftMargin.Text = Math.Round(Val(ConvertCMtoInches(txtLeftMargin.Text)), 3).ToString(CultureInfo.InvariantCulture)
             End If
 
             If (Val(txtBarHeight.Text) > 0) Then
-                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtBarHeight.Text)), 3).ToString(CultureInfo.InvariantCulture)
-                txtBarHeight.Text = Results
+                txtBarHeight.Text = Math.Round(Val(ConvertCMtoInches(txtBarHeight.Text)), 3).ToString(CultureInfo.InvariantCulture)
             End If
 
 
             If (Val(txtTextMargin.Text) > 0) Then
-                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtTextMargin.Text)), 3).ToString(CultureInfo.InvariantCulture)
-                txtTextMargin.Text = Results
+                txtTextMargin.Text = Math.Round(Val(ConvertCMtoInches(txtTextMargin.Text)), 3).ToString(CultureInfo.InvariantCulture)
             End If
 
             If (Val(txtShortBar.Text) > 0) Then
-                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtShortBar.Text)), 3).ToString(CultureInfo.InvariantCulture)
-                txtShortBar.Text = Results
+                txtShortBar.Text = Math.Round(Val(ConvertCMtoInches(txtShortBar.Text)), 3).ToString(CultureInfo.InvariantCulture)
             End If
 
             If (Val(txtUpperSpace.Text) > 0) Then
-                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtUpperSpace.Text)), 3).ToString(CultureInfo.InvariantCulture)
-                txtUpperSpace.Text = Results
+                txtUpperSpace.Text = Math.Round(Val(ConvertCMtoInches(txtUpperSpace.Text)), 3).ToString(CultureInfo.InvariantCulture)
             End If
 
             If (Val(txtBottomSpace.Text) > 0) Then
-                Dim Results As String = Math.Round(Val(ConvertCMtoInches(txtBottomSpace.Text)), 3).ToString(CultureInfo.InvariantCulture)
-                txtBottomSpace.Text = Results
+                txtBottomSpace.Text = Math.Round(Val(ConvertCMtoInches(txtBottomSpace.Text)), 3).ToString(CultureInfo.InvariantCulture)
             End If
         End If
     End Sub
@@ -377,7 +364,7 @@ Private Sub btnPrintImage_Click(ByVal sender As System.Object, ByVal e As System
 
     Try
         Dim printersDialog As New frmPrintersDialog(PrinterToUse)
-        printersDialog.ShowDialog(CType(Me, System.Windows.Forms.IWin32Window))
+        printersDialog.ShowDialog(Me)
         ' Printing goes ahead only on OK with a printer chosen. The name is remembered for the
         ' next print in this session.
         If printersDialog.DialogResult = DialogResult.OK And Not printersDialog.cboPrinter.Text = "" Then
@@ -850,7 +837,7 @@ Private Sub LoadExecuteDataToEncode(ByRef NameFile As String)
                     saveFileDialog1.InitialDirectory = sDirectoryName
                     ' FileCounter counts only data lines, so IMAGE: lines do not leave gaps in the
                     ' numbering.
-                    Barcode.SaveImageAs(sDirectoryName & "\" & FileCounter & "-" & filterData(imagename) & "-" & Format((Convert.ToDouble(Barcode.ResolutionCustomDPI)), "###") & "DPI" & fExtension, BF)
+                    Barcode.SaveImageAs(sDirectoryName & "\" & FileCounter & "-" & filterData(imagename) & "-" & Format(Convert.ToDouble(Barcode.ResolutionCustomDPI), "###") & "DPI" & fExtension, BF)
                     FileCounter = FileCounter + 1
                     imagename = ""
                 Else
@@ -1144,8 +1131,6 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
     Dim FileName As String = ""
     Dim Reader As XmlTextReader = Nothing
     Dim openFileDialog1 As New OpenFileDialog()
-    Dim VarsCMDImageGen() As String
-
 
     Try
         If CMDAPP = 1 Then
@@ -1168,8 +1153,6 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
     End Try
     If Not FileName = "" Then
         Try
-
-            ReDim VarsCMDImageGen(17)
             Reader = New XmlTextReader(FileName)
             ' With no resolver, DTD or external entity references in the file are not fetched.
             Reader.XmlResolver = Nothing
@@ -1186,22 +1169,22 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
                     Case "BackColor"
                         Barcode.BackColor = Color.FromArgb(CInt(Reader.ReadElementString("BackColor")))
                     Case "CaptionAbove"
-                        txtUpperCaption.Text = (Reader.ReadElementString("CaptionAbove"))
+                        txtUpperCaption.Text = Reader.ReadElementString("CaptionAbove")
                     Case "CaptionBelow"
-                        txtBottomCaption.Text = (Reader.ReadElementString("CaptionBelow"))
+                        txtBottomCaption.Text = Reader.ReadElementString("CaptionBelow")
                     Case "CaptionBottomAlignment"
                         ' The stored text must equal an existing item, so Left, Center or Right.
-                        cboBottomAlignment.SelectedItem = (Reader.ReadElementString("CaptionBottomAlignment"))
+                        cboBottomAlignment.SelectedItem = Reader.ReadElementString("CaptionBottomAlignment")
                     Case "CaptionBottomColor"
                         Barcode.CaptionBottomColor = Color.FromArgb(CInt(Reader.ReadElementString("CaptionBottomColor")))
                     Case "CaptionBottomSpace"
                         txtBottomSpace.Text = Reader.ReadElementString("CaptionBottomSpace")
                     Case "CaptionTopAlignment"
-                        cboUpperAlignment.SelectedItem = (Reader.ReadElementString("CaptionTopAlignment"))
+                        cboUpperAlignment.SelectedItem = Reader.ReadElementString("CaptionTopAlignment")
                     Case "CaptionTopColor"
                         Barcode.CaptionTopColor = Color.FromArgb(CInt(Reader.ReadElementString("CaptionTopColor")))
                     Case "CaptionTopSpace"
-                        txtUpperSpace.Text = (Reader.ReadElementString("CaptionTopSpace"))
+                        txtUpperSpace.Text = Reader.ReadElementString("CaptionTopSpace")
                     Case "DataToEncode"
                         txtDataToEncode.Text = Reader.ReadElementString("DataToEncode")
                     Case "ImageResolution"
@@ -1221,11 +1204,11 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
                     Case "SetUnitMetric"
                         Me.mnuSetToMetric.Checked = CBool(Reader.ReadElementString("SetUnitMetric"))
                     Case "Width"
-                        Barcode.Width = CInt((Reader.ReadElementString("Width")))
+                        Barcode.Width = CInt(Reader.ReadElementString("Width"))
                     Case "Top"
-                        Barcode.Top = CInt((Reader.ReadElementString("Top")))
+                        Barcode.Top = CInt(Reader.ReadElementString("Top"))
                     Case "Left"
-                        Barcode.Left = CInt((Reader.ReadElementString("Left")))
+                        Barcode.Left = CInt(Reader.ReadElementString("Left"))
                     Case "Height"
                         Barcode.Height = CInt(Reader.ReadElementString("Height"))
                     Case "LeftMargin"
@@ -1233,7 +1216,7 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
                     Case "TopMargin"
                         txtTopMargin.Text = Reader.ReadElementString("TopMargin")
                     Case "X"
-                        txtXCM.Text = CStr((Reader.ReadElementString("X")))
+                        txtXCM.Text = Reader.ReadElementString("X")
                     Case "Bitmap"
                         If CBool(Reader.ReadElementString("Bitmap")) Then
                             optBitmap.Checked = True
@@ -1243,13 +1226,13 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
                             optIndMF.Checked = True
                         End If
                     Case "BarHeight"
-                        txtBarHeight.Text = CStr(Reader.ReadElementString("BarHeight"))
+                        txtBarHeight.Text = Reader.ReadElementString("BarHeight")
                     Case "Code128Set"
-                        cboCode128Set.SelectedIndex = CInt((Reader.ReadElementString("Code128Set")))
+                        cboCode128Set.SelectedIndex = CInt(Reader.ReadElementString("Code128Set"))
                     Case "HRTextColor"
                         Barcode.TextFontColor = Color.FromArgb(CInt(Reader.ReadElementString("HRTextColor")))
                     Case "ShowHRText"
-                        chkShowText.Checked = (CBool(Reader.ReadElementString("ShowHRText")))
+                        chkShowText.Checked = CBool(Reader.ReadElementString("ShowHRText"))
                     Case "Symbology"
                         cboSymbology.SelectedIndex = CInt(Reader.ReadElementString("Symbology"))
                     Case "TextAbove"
@@ -1257,24 +1240,24 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
                     Case "TextMargin"
                         txtTextMargin.Text = Reader.ReadElementString("TextMargin")
                     Case "UPCESystem"
-                        Barcode.UPCESystem = CStr(Reader.ReadElementString("UPCESystem"))
+                        Barcode.UPCESystem = Reader.ReadElementString("UPCESystem")
                     Case "BearerBarHorizontal"
-                        txtBearerHorizontal.Text = CStr(Reader.ReadElementString("BearerBarHorizontal"))
+                        txtBearerHorizontal.Text = Reader.ReadElementString("BearerBarHorizontal")
                     Case "BearerBarVertical"
-                        txtBearerVertical.Text = CStr(Reader.ReadElementString("BearerBarVertical"))
+                        txtBearerVertical.Text = Reader.ReadElementString("BearerBarVertical")
                     Case "CharacterGrouping"
-                        txtTextSpacing.Text = CStr(Reader.ReadElementString("CharacterGrouping"))
+                        txtTextSpacing.Text = Reader.ReadElementString("CharacterGrouping")
                     Case "ShowCheckDigit"
-                        chkShowCheckDigit.Checked = (CBool(Reader.ReadElementString("ShowCheckDigit")))
+                        chkShowCheckDigit.Checked = CBool(Reader.ReadElementString("ShowCheckDigit"))
                         Barcode.CheckCharacterInText = chkShowCheckDigit.Checked
                     Case "UseCheckDigit"
-                        chkUseCheckDigit.Checked = (CBool(Reader.ReadElementString("UseCheckDigit")))
+                        chkUseCheckDigit.Checked = CBool(Reader.ReadElementString("UseCheckDigit"))
                     Case "USPSShortBar"
-                        txtShortBar.Text = CStr(Reader.ReadElementString("USPSShortBar"))
+                        txtShortBar.Text = Reader.ReadElementString("USPSShortBar")
                     Case "WhiteBarIncrease"
-                        txtWhiteBarIncrease.Text = CStr(Reader.ReadElementString("WhiteBarIncrease"))
+                        txtWhiteBarIncrease.Text = Reader.ReadElementString("WhiteBarIncrease")
                     Case "Wide2Narrow"
-                        txtW2NRatio.Text = CStr(Reader.ReadElementString("Wide2Narrow"))
+                        txtW2NRatio.Text = Reader.ReadElementString("Wide2Narrow")
                 End Select
 
             Loop
@@ -1476,7 +1459,7 @@ Private Sub GetRegistryValues()
     Dim tempstring As String
 
     tempstring = CStr(newKey.GetValue("DataToEncode", Barcode.DataToEncode))
-    Me.txtDataToEncode.Text = tempstring.ToString
+    Me.txtDataToEncode.Text = tempstring
 
     ' FirstTime is absent until SetRegistryValues first runs. Only then does an en-US culture
     ' force inches; after that the stored unit is used, with CM as the default.
@@ -1537,7 +1520,7 @@ Private Sub GetRegistryValues()
         tempstring = (Val(tempstring) * 1000).ToString
         Dim tempVal As Double = Val(tempstring)
         tempVal = Math.Round(tempVal / 1000, 3)
-        Barcode.XDimensionCM = Val(ConvertInchestoCM(Format(tempVal, "#.###").ToString))
+        Barcode.XDimensionCM = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValXDim(tempstring)
 
         'topmargin
@@ -1546,31 +1529,31 @@ Private Sub GetRegistryValues()
         ' the barcode from that rounded inch value, so screen and barcode agree. For example, 1 cm
         ' becomes ".394" in, which becomes 1.001 cm.
         tempVal = Val(tempstring)
-        Barcode.TopMarginCM = Val(ConvertInchestoCM(Format(tempVal, "#.###").ToString))
+        Barcode.TopMarginCM = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValTopMargin(tempstring)
 
         'leftmargin
         tempstring = ConvertCMtoInches(CStr(newKey.GetValue("LeftMargin", Barcode.LeftMarginCM)))
         tempVal = Val(tempstring)
-        Barcode.LeftMarginCM = Val(ConvertInchestoCM(Format(tempVal, "#.###").ToString))
+        Barcode.LeftMarginCM = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValLeftMargin(tempstring)
 
         'shortbar
         tempstring = ConvertCMtoInches(CStr(newKey.GetValue("USPSShortBar", Barcode.PostnetHeightShort)))
         tempVal = Val(tempstring)
-        Barcode.PostnetHeightShort = Val(ConvertInchestoCM(Format(tempVal, "#.###").ToString))
+        Barcode.PostnetHeightShort = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValShortBar(tempstring)
 
         'barheight
         tempstring = ConvertCMtoInches(CStr(newKey.GetValue("BarHeight", Barcode.BarHeightCM)))
         tempVal = Val(tempstring)
-        Barcode.BarHeightCM = Val(ConvertInchestoCM(Format(tempVal, "#.###").ToString))
+        Barcode.BarHeightCM = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValBarHeight(tempstring)
 
         'textmargin
         tempstring = ConvertCMtoInches(CStr(newKey.GetValue("TextMargin", Barcode.TextMarginCM)))
         tempVal = Val(tempstring)
-        Barcode.TextMarginCM = Val(ConvertInchestoCM(Format(tempVal, "#.###").ToString))
+        Barcode.TextMarginCM = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValTextMargin(tempstring)
 
     End If
@@ -1616,25 +1599,25 @@ Private Sub GetRegistryValues()
     Me.lblHRTextFont.Text = FontName
     tempstring = CStr(newKey.GetValue("HRTextFontSize", Barcode.Font.Size))
     NewFontSize = Convert.ToDouble(tempstring)
-    Me.lblHRTextFont.Text = lblHRTextFont.Text & ", " & tempstring.ToString
+    Me.lblHRTextFont.Text = lblHRTextFont.Text & ", " & tempstring
     Barcode.Font = New Font(FontName, CSng(NewFontSize))
 
     tempstring = CStr(newKey.GetValue("HRTextColor", Barcode.TextFontColor.ToArgb))
-    Me.lblHRTextColor.ForeColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Me.lblHRTextColor.BackColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Barcode.TextFontColor = Color.FromArgb((Convert.ToInt32(tempstring)))
+    Me.lblHRTextColor.ForeColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Me.lblHRTextColor.BackColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Barcode.TextFontColor = Color.FromArgb(Convert.ToInt32(tempstring))
 
     tempstring = CStr(newKey.GetValue("Wide2Narrow", Barcode.NarrowToWideRatio))
     Me.txtW2NRatio.Text = tempstring
 
-    tempstring = CStr(newKey.GetValue("UseCheckDigit", CStr(Barcode.CheckCharacter.ToString)))
+    tempstring = CStr(newKey.GetValue("UseCheckDigit", Barcode.CheckCharacter.ToString))
     If tempstring.Equals("True") Then
         Me.chkUseCheckDigit.Checked = True
     Else
         Me.chkUseCheckDigit.Checked = False
     End If
 
-    tempstring = CStr(newKey.GetValue("ShowCheckDigit", CStr(Barcode.CheckCharacterInText.ToString)))
+    tempstring = CStr(newKey.GetValue("ShowCheckDigit", Barcode.CheckCharacterInText.ToString))
     If tempstring.Equals("True") Then
         Me.chkShowCheckDigit.Checked = True
     Else
@@ -1643,16 +1626,16 @@ Private Sub GetRegistryValues()
     Barcode.CheckCharacterInText = chkShowCheckDigit.Checked
 
     tempstring = CStr(newKey.GetValue("CharacterGrouping", Barcode.CharacterGrouping))
-    Me.txtTextSpacing.Text = tempstring.ToString
+    Me.txtTextSpacing.Text = tempstring
 
     tempstring = CStr(newKey.GetValue("BearerBarVertical", Barcode.BearerBarVertical))
-    Me.txtBearerVertical.Text = tempstring.ToString
+    Me.txtBearerVertical.Text = tempstring
 
     tempstring = CStr(newKey.GetValue("BearerBarHorizontal", Barcode.BearerBarHorizontal))
-    Me.txtBearerHorizontal.Text = tempstring.ToString
+    Me.txtBearerHorizontal.Text = tempstring
 
     tempstring = CStr(newKey.GetValue("WhiteBarIncrease", Barcode.WhiteBarIncrease))
-    Me.txtWhiteBarIncrease.Text = tempstring.ToString
+    Me.txtWhiteBarIncrease.Text = tempstring
 
     ' Any stored value other than "0" or "Auto" selects system 1.
     tempstring = CStr(newKey.GetValue("UPCSystem", Barcode.UPCESystem.ToString))
@@ -1718,7 +1701,7 @@ Private Sub GetRegistryValues()
     Else
         tempstring = ConvertCMtoInches(CStr(newKey.GetValue("CaptionTopSpace", Barcode.CaptionTopSpace)))
         Dim tempval As Double = Val(tempstring)
-        Barcode.CaptionTopSpace = Val(ConvertInchestoCM(Format(tempval, "#.###").ToString))
+        Barcode.CaptionTopSpace = Val(ConvertInchestoCM(Format(tempval, "#.###")))
     End If
     ' Setting the text raises TextChanged, which reapplies the space unless OnStartUp is set.
     Me.txtUpperSpace.Text = tempstring
@@ -1728,7 +1711,7 @@ Private Sub GetRegistryValues()
     Else
         tempstring = ConvertCMtoInches(CStr(newKey.GetValue("CaptionBottomSpace", Barcode.CaptionBottomSpace)))
         Dim tempval As Double = Val(tempstring)
-        Barcode.CaptionBottomSpace = Val(ConvertInchestoCM(Format(tempval, "#.###").ToString))
+        Barcode.CaptionBottomSpace = Val(ConvertInchestoCM(Format(tempval, "#.###")))
     End If
     Me.txtBottomSpace.Text = tempstring
 
@@ -1743,23 +1726,23 @@ Private Sub GetRegistryValues()
     cboBottomAlignment.SelectedIndex = SelectedIndex
 
     tempstring = CStr(newKey.GetValue("CaptionBottomColor", Barcode.CaptionBottomColor.ToArgb))
-    Me.lblBottomCaptionColor.ForeColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Me.lblBottomCaptionColor.BackColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Barcode.CaptionBottomColor = Color.FromArgb((Convert.ToInt32(tempstring)))
+    Me.lblBottomCaptionColor.ForeColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Me.lblBottomCaptionColor.BackColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Barcode.CaptionBottomColor = Color.FromArgb(Convert.ToInt32(tempstring))
     tempstring = CStr(newKey.GetValue("CaptionTopColor", Barcode.CaptionTopColor.ToArgb))
-    Me.lblUpperCaptionColor.ForeColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Me.lblUpperCaptionColor.BackColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Barcode.CaptionTopColor = Color.FromArgb((Convert.ToInt32(tempstring)))
+    Me.lblUpperCaptionColor.ForeColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Me.lblUpperCaptionColor.BackColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Barcode.CaptionTopColor = Color.FromArgb(Convert.ToInt32(tempstring))
 
     tempstring = CStr(newKey.GetValue("BarColor", Barcode.ForeColor.ToArgb))
-    Me.lblBarColor.ForeColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Me.lblBarColor.BackColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Barcode.ForeColor = Color.FromArgb((Convert.ToInt32(tempstring)))
+    Me.lblBarColor.ForeColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Me.lblBarColor.BackColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Barcode.ForeColor = Color.FromArgb(Convert.ToInt32(tempstring))
 
     tempstring = CStr(newKey.GetValue("BackColor", Barcode.BackColor.ToArgb))
-    Me.lblBackgroundColor.ForeColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Me.lblBackgroundColor.BackColor = Color.FromArgb((Convert.ToInt32(tempstring)))
-    Barcode.BackColor = Color.FromArgb((Convert.ToInt32(tempstring)))
+    Me.lblBackgroundColor.ForeColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Me.lblBackgroundColor.BackColor = Color.FromArgb(Convert.ToInt32(tempstring))
+    Barcode.BackColor = Color.FromArgb(Convert.ToInt32(tempstring))
 
 
     FontName = CStr(newKey.GetValue("CaptionFontNameAbove", Barcode.CaptionFontAbove.Name))
@@ -1888,29 +1871,29 @@ Public Sub SetRegistryValues()
     ' Lengths are always written in cm, whatever the display unit. UnitsOfMeasurement records the
     ' display unit so GetRegistryValues can convert back for the text boxes.
     newKey.SetValue("DataToEncode", Barcode.DataToEncode)
-    newKey.SetValue("ApplyTilde", CStr(Barcode.ApplyTilde.ToString))
+    newKey.SetValue("ApplyTilde", Barcode.ApplyTilde.ToString)
     newKey.SetValue("ImageResolution", Me.txtImageDPI.Text)
-    newKey.SetValue("Orientation", CStr(Barcode.RotationAngle.ToString))
+    newKey.SetValue("Orientation", Barcode.RotationAngle.ToString)
     newKey.SetValue("XDimension", CStr(Barcode.XDimensionCM))
     newKey.SetValue("XDimensionMils", CStr(Barcode.XDimensionMILS))
     newKey.SetValue("TopMargin", CStr(Barcode.TopMarginCM))
     newKey.SetValue("LeftMargin", CStr(Barcode.LeftMarginCM))
     newKey.SetValue("USPSShortBar", CStr(Barcode.PostnetHeightShort))
     newKey.SetValue("Wide2Narrow", CStr(Barcode.NarrowToWideRatio))
-    newKey.SetValue("UseCheckDigit", CStr(Barcode.CheckCharacter.ToString))
-    newKey.SetValue("ShowCheckDigit", CStr(Barcode.CheckCharacterInText.ToString))
-    newKey.SetValue("CharacterGrouping", CStr(Barcode.CharacterGrouping.ToString))
-    newKey.SetValue("BearerBarVertical", CStr(Barcode.BearerBarVertical.ToString))
-    newKey.SetValue("BearerBarHorizontal", CStr(Barcode.BearerBarHorizontal.ToString))
-    newKey.SetValue("WhiteBarIncrease", CStr(Barcode.WhiteBarIncrease.ToString))
+    newKey.SetValue("UseCheckDigit", Barcode.CheckCharacter.ToString)
+    newKey.SetValue("ShowCheckDigit", Barcode.CheckCharacterInText.ToString)
+    newKey.SetValue("CharacterGrouping", Barcode.CharacterGrouping.ToString)
+    newKey.SetValue("BearerBarVertical", Barcode.BearerBarVertical.ToString)
+    newKey.SetValue("BearerBarHorizontal", Barcode.BearerBarHorizontal.ToString)
+    newKey.SetValue("WhiteBarIncrease", Barcode.WhiteBarIncrease.ToString)
     newKey.SetValue("BarHeight", CStr(Barcode.BarHeightCM))
     newKey.SetValue("TextMargin", CStr(Barcode.TextMarginCM))
     newKey.SetValue("Symbology", CStr(cboSymbology.SelectedItem))
-    newKey.SetValue("Code128Set", CStr(Barcode.Code128Set.ToString))
+    newKey.SetValue("Code128Set", Barcode.Code128Set.ToString)
     ' The key name is "UPCSystem", and it must match the GetValue in GetRegistryValues.
-    newKey.SetValue("UPCSystem", CStr(Barcode.UPCESystem.ToString))
-    newKey.SetValue("ShowHRText", CStr(Barcode.ShowText.ToString))
-    newKey.SetValue("TextAbove", CStr(Barcode.ShowTextLocation.ToString))
+    newKey.SetValue("UPCSystem", Barcode.UPCESystem.ToString)
+    newKey.SetValue("ShowHRText", Barcode.ShowText.ToString)
+    newKey.SetValue("TextAbove", Barcode.ShowTextLocation.ToString)
     newKey.SetValue("HRTextColor", CStr(Barcode.TextFontColor.ToArgb))
     newKey.SetValue("HRTextFontName", Barcode.Font.Name)
     newKey.SetValue("HRTextFontSize", Barcode.Font.Size)
@@ -1927,10 +1910,10 @@ Public Sub SetRegistryValues()
         newKey.SetValue("ImageToUse", "Bitmap")
     End If
 
-    newKey.SetValue("CaptionAbove", CStr(Barcode.CaptionAbove.ToString))
-    newKey.SetValue("CaptionBelow", CStr(Barcode.CaptionBelow.ToString))
+    newKey.SetValue("CaptionAbove", Barcode.CaptionAbove)
+    newKey.SetValue("CaptionBelow", Barcode.CaptionBelow)
     newKey.SetValue("CaptionTopSpace", CStr(Barcode.CaptionTopSpace))
-    newKey.SetValue("CaptionBottomSpace", CStr((Barcode.CaptionBottomSpace)))
+    newKey.SetValue("CaptionBottomSpace", CStr(Barcode.CaptionBottomSpace))
 
     ' Alignment is stored as the combo text Left/Center/Right rather than the enum names Near/Far,
     ' because GetRegistryValues finds it with FindString on the combo items.
@@ -1955,15 +1938,15 @@ Public Sub SetRegistryValues()
     newKey.SetValue("BarColor", CStr(Barcode.ForeColor.ToArgb))
     newKey.SetValue("BackColor", CStr(Barcode.BackColor.ToArgb))
 
-    newKey.SetValue("CaptionFontNameBelow", CStr(Barcode.CaptionFontBelow.Name))
+    newKey.SetValue("CaptionFontNameBelow", Barcode.CaptionFontBelow.Name)
     newKey.SetValue("CaptionFontSizeBelow", CStr(Barcode.CaptionFontBelow.Size))
-    newKey.SetValue("CaptionFontNameAbove", CStr(Barcode.CaptionFontAbove.Name))
+    newKey.SetValue("CaptionFontNameAbove", Barcode.CaptionFontAbove.Name)
     newKey.SetValue("CaptionFontSizeAbove", CStr(Barcode.CaptionFontAbove.Size))
 
-    newKey.SetValue("Height", CStr(Me.Height.ToString))
-    newKey.SetValue("Width", CStr(Me.Width.ToString))
-    newKey.SetValue("Top", CStr(Me.Top.ToString))
-    newKey.SetValue("Left", CStr(Me.Left.ToString))
+    newKey.SetValue("Height", Me.Height.ToString)
+    newKey.SetValue("Width", Me.Width.ToString)
+    newKey.SetValue("Top", Me.Top.ToString)
+    newKey.SetValue("Left", Me.Left.ToString)
     ' Written on every save, so the culture-based choice of units happens only once.
     newKey.SetValue("FirstTime", "False")
 
@@ -1980,8 +1963,7 @@ End Sub
 ''' reads CurrentCulture, not the UI culture.
 ''' </summary>
 Public Function IsWesternLangSetting() As Boolean
-    Dim tCurr As System.Threading.Thread = System.Threading.Thread.CurrentThread
-    Dim tCulture As System.Globalization.CultureInfo = tCurr.CurrentCulture
+    Dim tCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
     Dim bRetVal As Boolean = False
 
     If tCulture.EnglishName.Equals("English (United States)") Then

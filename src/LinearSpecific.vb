@@ -52,7 +52,7 @@ Public Class LinearSpecific
         ' gives 0), falls back to a short bar height of 0.127.
         If (Val(Me.txtShortBar.Text) > 0 And Val(Me.txtShortBar.Text) < 10) Then
             If mnuSetToMetric.Checked = True Then
-                Barcode.PostnetHeightShort = CType(Val(Me.txtShortBar.Text), Single)
+                Barcode.PostnetHeightShort = Val(Me.txtShortBar.Text)
 
             Else
                 ' In inch mode the text is converted, since the property takes centimetres.
@@ -72,7 +72,7 @@ Public Class LinearSpecific
 
         ' Out-of-range or non-numeric input leaves the previous ratio and preview unchanged.
         If (Val(Me.txtW2NRatio.Text) > 0 And Val(Me.txtW2NRatio.Text) < 10) Then
-            Barcode.NarrowToWideRatio = CType(Val(Me.txtW2NRatio.Text), Single)
+            Barcode.NarrowToWideRatio = Val(Me.txtW2NRatio.Text)
             PicBox.Image = getImage()
         End If
 

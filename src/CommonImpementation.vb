@@ -14,8 +14,6 @@ Imports Microsoft.Win32
 Public Class CommonImpementation
     Inherits Form1
 
-    Protected MyBitmap As Bitmap
-
     Protected TempFileNumber As Integer = 1           'helps to create a temp file#
     Protected FileTextSize As Integer = 24
     ''' <summary>
@@ -162,12 +160,8 @@ Public Class CommonImpementation
         ElseIf optBitmap.Checked = True Then
 
             Dim dataObj As New DataObject()
-            ' MyBitmap is cleared straight after, so the field never holds the bitmap between
-            ' calls.
-            MyBitmap = Barcode.BMPPicture
             dataObj.SetData(DataFormats.Bitmap, Barcode.BMPPicture)
             Clipboard.SetDataObject(dataObj)
-            MyBitmap = Nothing
             dataObj = Nothing
         End If
     End Sub
@@ -890,8 +884,7 @@ Private Sub LoadExecuteDataToEncode(ByRef NameFile As String)
 End Sub
 
 Private Sub CommonLoad(Optional ByRef SuppressChange As Boolean = True)
-    Dim FullAppTitle As String = Application.ProductName & " Version " & Application.ProductVersion.Substring(0, Me.ProductVersion.IndexOf("."))
-    Text = FullAppTitle
+    Text = Application.ProductName & " Version " & Application.ProductVersion.Substring(0, Me.ProductVersion.IndexOf("."))
     fixFonts(Me)
     SetToolTips(ToolTip1)
 
@@ -1272,7 +1265,6 @@ Private Sub LoadXMLFile(ByVal NameFile As String, Optional ByRef SuppressChange 
     lblBackgroundColor.BackColor = Barcode.BackColor
     lblBackgroundColor.ForeColor = Barcode.BackColor
     Barcode.BackColor = lblBackgroundColor.BackColor
-    Barcode.BackColor = Barcode.BackColor
 
     lblBarColor.ForeColor = Barcode.ForeColor
     lblBarColor.BackColor = Barcode.ForeColor

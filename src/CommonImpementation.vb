@@ -1505,7 +1505,9 @@ Private Sub GetRegistryValues()
         Me.ConvertScreenToInches()
 
         'handles xdim
-        tempstring = ConvertCMtoInches(CStr(newKey.GetValue("XDimension", Barcode.XDimensionCM)))
+        ' Lengths are stored with CStr in the culture's format. CSng reads them back as the metric
+        ' branch does, and Str hands them on with '.', which Val reads.
+        tempstring = ConvertCMtoInches(Str(CSng(newKey.GetValue("XDimension", Barcode.XDimensionCM))))
         ' Inch mode shows the X dimension in mils. The stored cm value goes to inches (3
         ' decimals), then mils, and the barcode is reset from that rounded value. For example,
         ' 0.0254 cm becomes ".01" in, then 10 mils, then 0.01 in, then 0.025 cm.
@@ -1516,7 +1518,7 @@ Private Sub GetRegistryValues()
         setRegValXDim(tempstring)
 
         'topmargin
-        tempstring = ConvertCMtoInches(CStr(newKey.GetValue("TopMargin", Barcode.TopMarginCM)))
+        tempstring = ConvertCMtoInches(Str(CSng(newKey.GetValue("TopMargin", Barcode.TopMarginCM))))
         ' Each length is stored in cm, shown in inches rounded to 3 decimals, and written back to
         ' the barcode from that rounded inch value, so screen and barcode agree. For example, 1 cm
         ' becomes ".394" in, which becomes 1.001 cm.
@@ -1525,25 +1527,25 @@ Private Sub GetRegistryValues()
         setRegValTopMargin(tempstring)
 
         'leftmargin
-        tempstring = ConvertCMtoInches(CStr(newKey.GetValue("LeftMargin", Barcode.LeftMarginCM)))
+        tempstring = ConvertCMtoInches(Str(CSng(newKey.GetValue("LeftMargin", Barcode.LeftMarginCM))))
         tempVal = Val(tempstring)
         Barcode.LeftMarginCM = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValLeftMargin(tempstring)
 
         'shortbar
-        tempstring = ConvertCMtoInches(CStr(newKey.GetValue("USPSShortBar", Barcode.PostnetHeightShort)))
+        tempstring = ConvertCMtoInches(Str(CSng(newKey.GetValue("USPSShortBar", Barcode.PostnetHeightShort))))
         tempVal = Val(tempstring)
         Barcode.PostnetHeightShort = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValShortBar(tempstring)
 
         'barheight
-        tempstring = ConvertCMtoInches(CStr(newKey.GetValue("BarHeight", Barcode.BarHeightCM)))
+        tempstring = ConvertCMtoInches(Str(CSng(newKey.GetValue("BarHeight", Barcode.BarHeightCM))))
         tempVal = Val(tempstring)
         Barcode.BarHeightCM = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValBarHeight(tempstring)
 
         'textmargin
-        tempstring = ConvertCMtoInches(CStr(newKey.GetValue("TextMargin", Barcode.TextMarginCM)))
+        tempstring = ConvertCMtoInches(Str(CSng(newKey.GetValue("TextMargin", Barcode.TextMarginCM))))
         tempVal = Val(tempstring)
         Barcode.TextMarginCM = Val(ConvertInchestoCM(Format(tempVal, "#.###")))
         setRegValTextMargin(tempstring)
@@ -1691,9 +1693,9 @@ Private Sub GetRegistryValues()
         tempstring = CStr(newKey.GetValue("CaptionTopSpace", Barcode.CaptionTopSpace))
         Barcode.CaptionTopSpace = Val(tempstring)
     Else
-        tempstring = ConvertCMtoInches(CStr(newKey.GetValue("CaptionTopSpace", Barcode.CaptionTopSpace)))
+        tempstring = ConvertCMtoInches(Str(CSng(newKey.GetValue("CaptionTopSpace", Barcode.CaptionTopSpace))))
         Dim tempval As Double = Val(tempstring)
-        Barcode.CaptionTopSpace = Val(ConvertInchestoCM(Format(tempval, "#.###")))
+        Barcode.CaptionTopSpace = Val(ConvertInchestoCM(tempval.ToString("#.###", CultureInfo.InvariantCulture)))
     End If
     ' Setting the text raises TextChanged, which reapplies the space unless OnStartUp is set.
     Me.txtUpperSpace.Text = tempstring
@@ -1701,9 +1703,9 @@ Private Sub GetRegistryValues()
         tempstring = CStr(newKey.GetValue("CaptionBottomSpace", Barcode.CaptionBottomSpace))
         Barcode.CaptionBottomSpace = Val(tempstring)
     Else
-        tempstring = ConvertCMtoInches(CStr(newKey.GetValue("CaptionBottomSpace", Barcode.CaptionBottomSpace)))
+        tempstring = ConvertCMtoInches(Str(CSng(newKey.GetValue("CaptionBottomSpace", Barcode.CaptionBottomSpace))))
         Dim tempval As Double = Val(tempstring)
-        Barcode.CaptionBottomSpace = Val(ConvertInchestoCM(Format(tempval, "#.###")))
+        Barcode.CaptionBottomSpace = Val(ConvertInchestoCM(tempval.ToString("#.###", CultureInfo.InvariantCulture)))
     End If
     Me.txtBottomSpace.Text = tempstring
 

@@ -340,8 +340,8 @@ Namespace IDAutomation.Windows.Forms.LinearBarCode
             If dpi <= 0 Then dpi = 96
             Dim s As Single = dpi / 2.54F
             ' Across the bars, one module is a whole number of pixels, so that readers can tell
-            ' narrow bars from wide ones.
-            Dim sx As Single = Math.Max(CSng(Math.Round(XDimensionCM * s)), 1) / XDimensionCM
+            ' narrow bars from wide ones. An X dimension of 0 or less draws each bar one pixel wide.
+            Dim sx As Single = If(XDimensionCM > 0, Math.Max(CSng(Math.Round(XDimensionCM * s)), 1) / XDimensionCM, s)
             Dim bars As New List(Of RectangleF)
             Dim codeWidth, codeHeight As Single
             Dim text As String = Encode(bars, codeWidth, codeHeight)

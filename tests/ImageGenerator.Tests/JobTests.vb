@@ -168,6 +168,15 @@ Public Class JobTests
             Assert.Equal(".028", form.txtXCM.Text)
             Assert.Equal(1.0F, form.Barcode.BarHeightCM)
         End Using
+        ' A start in inch mode with a decimal comma keeps the stored lengths.
+        PrepareStart()
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(SettingsKey).SetValue("UnitsOfMeasurement", "Inches")
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Using form As New TestForm()
+            form.Show()
+            Assert.Equal(0.03F, form.Barcode.XDimensionCM)
+            Assert.Equal(1.001F, form.Barcode.BarHeightCM)
+        End Using
     End Sub
 
     <Fact>

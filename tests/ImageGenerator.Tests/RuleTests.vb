@@ -83,6 +83,11 @@ Public Class RuleTests
             form.txtShortBar.Text = "0.2"
             form.txtShortBar.Text = "20"
             Assert.Equal(0.127F, form.Barcode.PostnetHeightShort)
+            ' Inch mode applies any X dimension, an empty box too.
+            form.mnuSetToInches.PerformClick()
+            form.txtXCM.Text = ""
+            Assert.Equal(0.0F, form.Barcode.XDimensionCM)
+            Assert.NotSame(preview, form.PicBox.Image)
         End Using
     End Sub
 
